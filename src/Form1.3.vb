@@ -34,7 +34,7 @@ Partial Public Class Form1
                     Dim Keys As String() = key.GetSubKeyNames()
                     ' Only the first subkey name is used; with none, indexing throws and the catch
                     ' below applies.
-                    fixkeys = "Hkey_Users" & "\" & Keys(0) 'gets UID value from key and builds fixkeys string
+                    fixkeys = "HKEY_USERS" & "\" & Keys(0) 'gets UID value from key and builds fixkeys string
                     s21key = Keys(0)
 
                 Case Is = 6
@@ -43,7 +43,7 @@ Partial Public Class Form1
                     Dim Keys As String() = key.GetSubKeyNames()
                     ' Takes the fourth subkey under HKEY_USERS by position, so it depends on
                     ' enumeration order and needs at least four entries.
-                    fixkeys = "Hkey_Users" & "\" & Keys(3) 'gets UID value from key and builds fixkeys string
+                    fixkeys = "HKEY_USERS" & "\" & Keys(3) 'gets UID value from key and builds fixkeys string
                     s21key = Keys(3)
             End Select
 

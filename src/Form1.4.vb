@@ -41,10 +41,9 @@ Partial Public Class Form1
                 'Enable registry tools for the account's SID key
                 Registry.SetValue(skey & "\Software\Microsoft\Windows\CurrentVersion\Policies\system", "disableregistrytools", 0)
             End If
-            ' On version 7 the value goes under Policies\Explorer instead of Policies\System.
             If osversion() = 7 Then
                 'Enable registry tools for the account's SID key
-                Registry.SetValue(skey & "\Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "disableregistrytools", 0)
+                Registry.SetValue(skey & "\Software\Microsoft\Windows\CurrentVersion\Policies\System", "disableregistrytools", 0)
             End If
 
         End If
@@ -600,9 +599,8 @@ Partial Public Class Form1
             boolchk = True
             If osversion() = 5 Then
                 ' The unnamed default value of an App Paths entry gives the full path used when
-                ' MSCONFIG.EXE is started by name, for example from Run. The root name at the
-                ' start of the path is matched without regard to case.
-                Registry.SetValue("Hkey_local_machine\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\MSCONFIG.EXE", "", "C:\WINDOWS\PCHealth\HelpCtr\Binaries\MSConfig.exe", Microsoft.Win32.RegistryValueKind.String)
+                ' MSCONFIG.EXE is started by name, for example from Run.
+                Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\MSCONFIG.EXE", "", "C:\WINDOWS\PCHealth\HelpCtr\Binaries\MSConfig.exe", Microsoft.Win32.RegistryValueKind.String)
             End If
         End If
 #End Region

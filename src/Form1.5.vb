@@ -213,7 +213,7 @@ Partial Public Class Form1
             Next
             ' This is the first of three SafeBoot roots. The end of each pass of the outer loop
             ' swaps in the next root.
-            regstrysafemode = "Hkey_Local_Machine\System\CurrentControlSet\Control\SafeBoot"
+            regstrysafemode = "HKEY_LOCAL_MACHINE\System\CurrentControlSet\Control\SafeBoot"
 
             Dim LM As Microsoft.Win32.RegistryKey
             ' LM is used only to check that Control exists under CurrentControlSet. LM2 is the key

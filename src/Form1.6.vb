@@ -185,7 +185,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub RepairExplorerexeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RepairExplorerexeToolStripMenuItem.Click
         Try
-            Registry.SetValue("Hkey_local_machine\SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "Shell", _
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "Shell", _
                               "Explorer.exe", RegistryValueKind.String)
         Catch ex As Exception
             MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)

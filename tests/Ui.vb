@@ -61,6 +61,26 @@ Friend Class Ui
         onTick.Add(action)
     End Sub
 
+    ''' <summary>
+    ''' Once the dialog is open, picks file in it as a user would, or cancels it when file is
+    ''' Nothing.
+    ''' </summary>
+    Public Sub ChooseFile(dialog As FileDialog, file As String)
+        Dim part = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+        Dim done As Boolean = False
+        Whenever(Sub()
+                     Dim open = CType(part("openSaveButton"), Button)
+                     If done OrElse Not open.Visible Then Exit Sub
+                     done = True
+                     If file Is Nothing Then
+                         CType(part("cancelButton"), Button).PerformClick()
+                     Else
+                         CType(part("fileNameComboBox"), ComboBox).Text = file
+                         open.PerformClick()
+                     End If
+                 End Sub)
+    End Sub
+
     ''' <summary>The main window, shown, which runs Form1_Load.</summary>
     Public Function Main() As Re_Enable_v2.Form1
         MyProject.Forms.Form1.Show()
@@ -115,3 +135,33 @@ Friend Class Ui
         End Try
     End Sub
 End Class
+
+''' <summary>Reads and arranges the stand-in registry, by full paths as Registry.SetValue takes them.</summary>
+Friend Module Reg
+    Public Const User As String = "HKEY_USERS\" & Ui.Sid & "\Software\Microsoft\Windows\CurrentVersion\"
+    Public Const Hkcu As String = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\"
+    Public Const Hklm As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\"
+
+    Public Function Value(key As String, name As String) As Object
+        Return Registry.GetValue(key, name, Nothing)
+    End Function
+
+    Public Function Exists(key As String) As Boolean
+        Return Open(key) IsNot Nothing
+    End Function
+
+    Public Sub Remove(key As String, ParamArray names As String())
+        Using k = Open(key)
+            If k Is Nothing Then Exit Sub
+            For Each name In names
+                k.DeleteValue(name, False)
+            Next
+        End Using
+    End Sub
+
+    Private Function Open(key As String) As RegistryKey
+        Dim root = key.Substring(0, key.IndexOf("\"c))
+        Dim hive = If(root = "HKEY_USERS", Registry.Users, If(root = "HKEY_CURRENT_USER", Registry.CurrentUser, Registry.LocalMachine))
+        Return hive.OpenSubKey(key.Substring(root.Length + 1), True)
+    End Function
+End Module
