@@ -10,7 +10,7 @@ Public Class Form2
     Public myCaller As New ScanDelAutorun
     ''' <summary>
     ''' This is the next ImageList index and the hit count. Every hit adds one icon and one item, so
-    ''' they stay aligned. It is never reset, so they still match after a rescan.
+    ''' they stay aligned. A rescan clears both lists and starts it again at 0.
     ''' </summary>
     Private nIndex As Integer = 0
     Dim Label2
@@ -127,6 +127,9 @@ Public Class Form2
     ''' </summary>
     Public Sub startscan()
         Button4.Enabled = False
+        ListView1.Items.Clear()
+        ImageList1.Images.Clear()
+        nIndex = 0
         Me.Show()
         Scan.Show()
         Me.Refresh()
