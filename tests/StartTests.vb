@@ -90,6 +90,10 @@ Public Class StartTests
 
     <Fact>
     Public Sub TheToolsStartTheirProgramsAndGroupPolicyIsNotFoundOnXp()
+        ' A drive letter's path is a relative name here, found in the folder the program is in: it
+        ' starts in the run folder, and Edit Hosts moves it to Systemroot's.
+        Const gpedit As String = "C:\Windows\System32\gpedit.msc"
+        Directory.SetCurrentDirectory(Ui.RunDir)
         Ui.ClearStarted()
         Ui.Run(Sub(ui)
                    Dim main = ui.Main()
@@ -99,11 +103,26 @@ Public Class StartTests
                    Assert.Equal("Msconfig.exe ", Ui.Started(2).Last())
                    main.TaskManagerToolStripMenuItem.PerformClick()
                    Assert.Equal("Taskmgr.exe ", Ui.Started(3).Last())
+                   main.GpeditmscToolStripMenuItem.PerformClick()
+                   Assert.Equal("Gpedit.msc ", Ui.Started(4).Last())
+                   main.HostsToolStripMenuItem.PerformClick()
+                   Assert.StartsWith("notepad.exe ", Ui.Started(5).Last())
+                   main.GpeditmscToolStripMenuItem.PerformClick()
+                   Assert.Equal("Gpedit.msc ", Ui.Started(6).Last())
+                   Assert.Empty(ui.Messages)
                End Sub)
-        Ui.WithVersion("5.1", Sub() Ui.Run(Sub(ui)
-                                                ui.Main().GpeditmscToolStripMenuItem.PerformClick()
-                                                Assert.Single(ui.Messages)
-                                                Assert.StartsWith("C:\Windows\System32\Gpedit.msc" & vbCr & "Not Found", ui.Messages(0))
-                                            End Sub))
+        ' Windows XP Home has no gpedit.msc.
+        Directory.SetCurrentDirectory(Ui.RunDir)
+        File.Move(gpedit, gpedit & ".away")
+        Try
+            Ui.WithVersion("5.1", Sub() Ui.Run(Sub(ui)
+                                                    ui.Main().GpeditmscToolStripMenuItem.PerformClick()
+                                                    Assert.Single(ui.Messages)
+                                                    Assert.StartsWith("C:\Windows\System32\Gpedit.msc" & vbCr & "Not Found", ui.Messages(0))
+                                                End Sub))
+        Finally
+            File.Move(gpedit & ".away", gpedit)
+        End Try
+        Assert.Equal(6, Ui.Started(0).Length)
     End Sub
 End Class
