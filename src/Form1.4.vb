@@ -120,10 +120,11 @@ Partial Public Class Form1
             'SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "Type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            ' 2147483649 is &H80000001, the value of the predefined HKEY_CURRENT_USER handle.
-            ' RegPath and ValueName therefore name a setting in the current user's hive. The same
-            ' number is used by every entry below that writes HkeyRoot.
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "HkeyRoot", 2147483649)
+            ' &H80000001 is the value of the predefined HKEY_CURRENT_USER handle, an Integer and so
+            ' stored as a DWORD. RegPath and ValueName therefore name a setting in the current
+            ' user's hive. The same number is used by every entry below that writes HkeyRoot except
+            ' SimpleSharing, whose &H80000002 is HKEY_LOCAL_MACHINE.
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ClassicViewState", "ValueName", "ClassicViewState", Microsoft.Win32.RegistryValueKind.String)
             ' For this entry a ticked box writes 0 and a cleared box writes 1, the reverse of most
@@ -142,7 +143,7 @@ Partial Public Class Form1
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "ValueName", "{21EC2020-3AEA-1069-A2DD-08002B30309D}", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "CheckedValue", 0)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "UncheckedValue", 1)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ControlPanelInMyComputer", "HelpID", "Shell.hlp#51150", Microsoft.Win32.RegistryValueKind.String)
 
 
@@ -150,7 +151,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30507"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "Type", "CheckBox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "ValueName", "SeparateProcess", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DesktopProcess", "CheckedValue", 1)
@@ -166,7 +167,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30517"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "Type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "ValueName", "DisableThumbnailCache", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\DisableThumbCache", "CheckedValue", 1)
@@ -178,7 +179,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30514"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "Type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "ValueName", "FolderContentsInfoTip", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FolderSizeTip", "CheckedValue", 1)
@@ -189,7 +190,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30511"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "ValueName", "FriendlyTree", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\FriendlyTree", "CheckedValue", 1)
@@ -211,7 +212,7 @@ Partial Public Class Form1
             ' stay distinct.
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "type", "Radio", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "ValueName", "Hidden", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\NOHIDDEN", "CheckedValue", 2)
@@ -221,7 +222,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30500"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "type", "Radio", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "ValueName", "Hidden", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\Hidden\SHOWALL", "CheckedValue", 1)
@@ -232,7 +233,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30503"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "ValueName", "HideFileExt", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\HideFileExt", "CheckedValue", 1)
@@ -244,7 +245,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30509"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "ValueName", "NoNetCrawling", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\NetCrawler", "CheckedValue", 1)
@@ -260,7 +261,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30513"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "ValueName", "PersistBrowsers", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\PersistBrowsers", "CheckedValue", 1)
@@ -272,7 +273,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30512"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "ValueName", "ShowCompColor", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowCompColor", "CheckedValue", 1)
@@ -284,7 +285,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30504"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\CabinetState", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "ValueName", "FullPath", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPath", "CheckedValue", 1)
@@ -296,7 +297,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30505"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\CabinetState", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "ValueName", "FullPathAddress", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowFullPathAddress", "CheckedValue", 1)
@@ -308,7 +309,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30502"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "ValueName", "ShowInfoTip", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\ShowInfoTip", "CheckedValue", 1)
@@ -320,7 +321,7 @@ Partial Public Class Form1
             ft = "@Shell32.dll ,-30518"
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "Text", "@Shell32.dll,-30518")
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "HkeyRoot", 80000002, Microsoft.Win32.RegistryValueKind.DWord)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "HkeyRoot", &H80000002, Microsoft.Win32.RegistryValueKind.DWord)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "RegPath", "System\CurrentControlSet\Control\LSA", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "ValueName", "ForceGuest", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SimpleSharing", "CheckedValue", 1)
@@ -333,7 +334,7 @@ Partial Public Class Form1
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "type", "Checkbox", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "WarningIfNotDefault", "@Shell32.dll,-28964", Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\SuperHidden", "ValueName", "ShowSuperHidden", Microsoft.Win32.RegistryValueKind.String)
             ' Like ClassicViewState, a ticked box writes 0 and a cleared box writes 1.
@@ -353,7 +354,7 @@ Partial Public Class Form1
             ' ft is not reassigned for this entry, so Text gets the value set before
             ' SuperHidden\Policy. Moving or removing that assignment changes this text.
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "Text", ft, Microsoft.Win32.RegistryValueKind.String)
-            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "HkeyRoot", 2147483649)
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "HkeyRoot", &H80000001)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "ValueName", "WebViewBarricade", Microsoft.Win32.RegistryValueKind.String)
             Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Folder\WebViewBarricade", "CheckedValue", 1)
@@ -372,7 +373,7 @@ Partial Public Class Form1
                     'AlwaysShowMenus
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "Text", "@Shell32.dll,-30557")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "ValueName", "AlwaysShowMenus")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AlwaysShowMenus", "CheckedValue", 1)
@@ -381,7 +382,7 @@ Partial Public Class Form1
                     'AutoCheckSelect
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "Text", "@Shell32.dll,-30522")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "ValueName", "AutoCheckSelect")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\AutoCheckSelect", "CheckedValue", 1)
@@ -390,7 +391,7 @@ Partial Public Class Form1
                     'ClassicViewState
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "Text", "@Shell32.dll,-30506")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "ValueName", "ClassicViewState")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ClassicViewState", "CheckedValue", 0)
@@ -400,7 +401,7 @@ Partial Public Class Form1
                     'HideFileExt
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "Text", "@Shell32.dll,-30503")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "ValueName", "HideFileExt")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\HideFileExt", "CheckedValue", 1)
@@ -410,7 +411,7 @@ Partial Public Class Form1
                     'SharingWizardOn
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "Text", "@Shell32.dll,-30551")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "ValueName", "SharingWizardOn")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\SharingWizardOn", "CheckedValue", 1)
@@ -419,7 +420,7 @@ Partial Public Class Form1
                     'ShowDriveLetters
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "Text", "@Shell32.dll,-30556")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "ValueName", "ShowDriveLettersFirst")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowDriveLetters", "CheckedValue", 0)
@@ -429,7 +430,7 @@ Partial Public Class Form1
                     'ShowPreviewHandlers
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "Text", "@Shell32.dll,-30555")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "ValueName", "ShowPreviewHandlers")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowPreviewHandlers", "CheckedValue", 1)
@@ -438,7 +439,7 @@ Partial Public Class Form1
                     'ShowTypeOverlay
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "type", "Checkbox")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "Text", "@Shell32.dll,-305")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "ValueName", "ShowTypeOverlay")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\ShowTypeOverlay", "CheckedValue", 1)
@@ -458,15 +459,16 @@ Partial Public Class Form1
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USELISTVIEW", "ValueName", "TypeAhead")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USELISTVIEW", "CheckedValue", 0)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USELISTVIEW", "DefaultValue", 0)
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USELISTVIEW", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USELISTVIEW", "HkeyRoot", &H80000001)
                     'TypeAhead\USEWORDWHEEL
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "type", "Radio")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "Text", "@Shell32.dll,-30560")
-                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "HkeyRoot", 2147483649)
+                    Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "HkeyRoot", &H80000001)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "RegPath", "Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "ValueName", "TypeAhead")
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "CheckedValue", 1)
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\explorer\Advanced\Folder\TypeAhead\USEWORDWHEEL", "DefaultValue", 0)
+                    skey2.Close()
                 End If
 
             End If
@@ -527,7 +529,7 @@ Partial Public Class Form1
             Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "DragAndDrop", 0, Microsoft.Win32.RegistryValueKind.DWord)
             Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "Execution", 0, Microsoft.Win32.RegistryValueKind.DWord)
             Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "Property Pages", 0, Microsoft.Win32.RegistryValueKind.DWord)
-            Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "Property Pages", 0, Microsoft.Win32.RegistryValueKind.DWord)
+            Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "Task Creation", 0, Microsoft.Win32.RegistryValueKind.DWord)
             Registry.SetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0", "Task Deletion", 0, Microsoft.Win32.RegistryValueKind.DWord)
         End If
 #End Region
@@ -610,7 +612,7 @@ Partial Public Class Form1
         ' current version.
         If boolchk = True Then
             Dim rs As Integer
-            rs = MsgBox("Restart Required For Settings To Take Affect" & vbCr & "Yes To Restart Now - No To Restart Later", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question)
+            rs = MsgBox("Restart Required For Settings To Take Affect" & vbCr & "Yes To Restart Now - No To Restart Later", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
             ' Answering No returns with every setting already written; they take effect at the
             ' next restart.
             If rs = MsgBoxResult.No Then

@@ -9,8 +9,9 @@ Partial Public Class Form1
     ''' the only way out before any registry change is made.
     ''' </summary>
     Private Sub WindowsVistaSevenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WindowsVistaSevenToolStripMenuItem.Click
-        ' Any other result from osversion() skips every write and goes straight to the closing
-        ' message.
+        ' Any other result from osversion() skips every write and shows no message. restored is
+        ' set once the writes start and cleared by any failed write.
+        Dim restored As Boolean = False
         If osversion() > 5 Then
             Select Case MsgBox("Re-Enable will Delete registry modifications and reset to defaults" & Chr(13) & _
                                "Re-Enable will NOT enable safemode if disabled by NoSafeMode.exe " & Chr(13) & " " _
@@ -18,6 +19,7 @@ Partial Public Class Form1
                 Case MsgBoxResult.No
                     Exit Sub
                 Case Else
+                    restored = True
                     Dim startSafeModewith As String
                     ' Starts with the Minimal list (plain safe mode). The loop below switches it
                     ' to Network (safe mode with networking) for its second pass.
@@ -34,68 +36,69 @@ Partial Public Class Form1
                         Try
                             ' Each subkey name is the service, driver or driver group allowed to
                             ' start. The string written is only a label for it.
-                            Registry.SetValue(localMachine & startSafeModewith & "\DcomLaunch", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\dmadmin", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\dmboot.sys", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\dmio.sys", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\dmload.sys", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\dmserver", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\EFS", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\EventLog", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\File system", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\Filter", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\HelpSvc", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\KeyIso", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\Netlogon", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\PCI Configuration", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\PlugPlay", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\PNP Filter", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\Primary disk", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\RpcEptMapper", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\RpcSs", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\sascsvr", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\SCSI Class", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\sermouse.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\sr.sys", "(Default value)", "FSFilter System Recovery", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\SRService", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\SWPRV", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\System Bus Extender", "(Default value)", "Driver Group", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\TabletInputService", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\TBS", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\TrustedInstaller", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\VDS", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\vga.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\vgasave.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\vmms", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\volmgr.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\volmgrx.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\WinMgmt", "(Default value)", "Service", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\Wudfpf", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\Wudfrd", "(Default value)", "Driver", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\WudfSvc", "(Default value)", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\DcomLaunch", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\dmadmin", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\dmboot.sys", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\dmio.sys", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\dmload.sys", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\dmserver", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\EFS", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\EventLog", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\File system", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\Filter", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\HelpSvc", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\KeyIso", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\Netlogon", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\PCI Configuration", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\PlugPlay", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\PNP Filter", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\Primary disk", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\RpcEptMapper", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\RpcSs", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\sascsvr", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\SCSI Class", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\sermouse.sys", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\sr.sys", "", "FSFilter System Recovery", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\SRService", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\SWPRV", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\System Bus Extender", "", "Driver Group", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\TabletInputService", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\TBS", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\TrustedInstaller", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\VDS", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\vga.sys", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\vgasave.sys", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\vmms", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\volmgr.sys", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\volmgrx.sys", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\WinMgmt", "", "Service", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\Wudfpf", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\Wudfrd", "", "Driver", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\WudfSvc", "", "Service", RegistryValueKind.String)
                             ' Keys named by a GUID are device setup classes. The text written is
                             ' only a description of the class.
-                            Registry.SetValue(localMachine & startSafeModewith & "\{36FC9E60-C465-11CF-8056-444553540000}", "(Default value)", "Universal Serial Bus controllers", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E965-E325-11CE-BFC1-08002BE10318}", "(Default value)", "CD-ROM Drive", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E967-E325-11CE-BFC1-08002BE10318}", "(Default value)", "DiskDrive", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E969-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Standard floppy disk controller", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96A-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Hdc", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96B-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Keyboard", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96F-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Mouse", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E977-E325-11CE-BFC1-08002BE10318}", "(Default value)", "PCMCIA Adapters", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E97B-E325-11CE-BFC1-08002BE10318}", "(Default value)", "SCSIAdapter", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E97D-E325-11CE-BFC1-08002BE10318}", "(Default value)", "System", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E980-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Floppy disk drive", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{533C5B84-EC70-11D2-9505-00C04F79DEAF}", "(Default value)", "Volume shadow copy", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{6BDD1FC1-810F-11D0-BEC7-08002BE2092F}", "(Default value)", "IEEE 1394 Bus host controllers", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{D48179BE-EC20-11D1-B6B8-00C04FA372A7}", "(Default value)", "SBP2 IEEE 1394 Devices", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{71A27CDD-812A-11D0-BEC7-08002BE2092F}", "(Default value)", "Volume", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{D94EE5D8-D189-4994-83D2-F68D7D41B0E6}", "(Default value)", "SecurityDevices", RegistryValueKind.String)
-                            Registry.SetValue(localMachine & startSafeModewith & "\{745A17A0-74D3-11D0-B6FE-00A0C90F57DA}", "(Default value)", "Human Interface Devices", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{36FC9E60-C465-11CF-8056-444553540000}", "", "Universal Serial Bus controllers", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E965-E325-11CE-BFC1-08002BE10318}", "", "CD-ROM Drive", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E967-E325-11CE-BFC1-08002BE10318}", "", "DiskDrive", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E969-E325-11CE-BFC1-08002BE10318}", "", "Standard floppy disk controller", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96A-E325-11CE-BFC1-08002BE10318}", "", "Hdc", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96B-E325-11CE-BFC1-08002BE10318}", "", "Keyboard", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E96F-E325-11CE-BFC1-08002BE10318}", "", "Mouse", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E977-E325-11CE-BFC1-08002BE10318}", "", "PCMCIA Adapters", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E97B-E325-11CE-BFC1-08002BE10318}", "", "SCSIAdapter", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E97D-E325-11CE-BFC1-08002BE10318}", "", "System", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{4D36E980-E325-11CE-BFC1-08002BE10318}", "", "Floppy disk drive", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{533C5B84-EC70-11D2-9505-00C04F79DEAF}", "", "Volume shadow copy", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{6BDD1FC1-810F-11D0-BEC7-08002BE2092F}", "", "IEEE 1394 Bus host controllers", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{D48179BE-EC20-11D1-B6B8-00C04FA372A7}", "", "SBP2 IEEE 1394 Devices", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{71A27CDD-812A-11D0-BEC7-08002BE2092F}", "", "Volume", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{D94EE5D8-D189-4994-83D2-F68D7D41B0E6}", "", "SecurityDevices", RegistryValueKind.String)
+                            Registry.SetValue(localMachine & startSafeModewith & "\{745A17A0-74D3-11D0-B6FE-00A0C90F57DA}", "", "Human Interface Devices", RegistryValueKind.String)
                         Catch ex As Exception
                             ' The error is shown once per failed pass, so a full failure shows two
                             ' dialogs here and possibly a third below.
                             MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                            restored = False
                         End Try
                         ' This assignment sits outside the Try, so a failed first pass still moves
                         ' the second pass to Network. It is also still Network after the loop
@@ -105,78 +108,79 @@ Partial Public Class Form1
                     ' startSafeModewith is "\Network" at this point, so these entries go only to
                     ' the networking list, on top of the shared set.
                     Try
-                        Registry.SetValue(localMachine & startSafeModewith & "\Browser", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\BFE", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\dfsc", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Dhcp", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Dot3svc", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Eaphost", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\EFS", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\DnsCache", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\IKEEXT", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\ip6fw.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\ipnat.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\LanmanServer", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\LanmanWorkstation", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\LmHosts", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Messenger", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\MPSDrv", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\MpSSvc", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb10", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb20", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NativeWifiP", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NDIS", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NDIS Wrapper", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\ndiscap", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Ndisuio", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetBIOS", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetBIOSGroup", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetBT", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetDDEGroup", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetMan", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\netprofm", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Network", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NetworkProvider", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NlaSvc", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Nsi", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\nsiproxy.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NTDS", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\NtLmSsp", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\PNP_TDI", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\PolicyAgent", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Power", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\ProfDvc", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdbss", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdpcdd.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdpdd.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdpencdd.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdpwd.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\rdsessmgr", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\SCardSvr", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\SharedAccess", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Streams Drivers", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Tcpip", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\TDI", "(Default value)", "Driver Group", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\tdpipe.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\tdtcp.sys", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\termservice", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\VaultSvc", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\WinDefend", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\Wlansvc", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\WudfUsbccidDriver", "(Default value)", "Driver", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\WZCSVC", "(Default value)", "Service", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E972-E325-11CE-BFC1-08002BE10318}", "(Default value)", "Net", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E973-E325-11CE-BFC1-08002BE10318}", "(Default value)", "NetClient", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E974-E325-11CE-BFC1-08002BE10318}", "(Default value)", "NetService", RegistryValueKind.String)
-                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E975-E325-11CE-BFC1-08002BE10318}", "(Default value)", "NetTrans", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Browser", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\BFE", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\dfsc", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Dhcp", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Dot3svc", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Eaphost", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\EFS", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\DnsCache", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\IKEEXT", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\ip6fw.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\ipnat.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\LanmanServer", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\LanmanWorkstation", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\LmHosts", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Messenger", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\MPSDrv", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\MpSSvc", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb10", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\mrxsmb20", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NativeWifiP", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NDIS", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NDIS Wrapper", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\ndiscap", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Ndisuio", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetBIOS", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetBIOSGroup", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetBT", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetDDEGroup", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetMan", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\netprofm", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Network", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NetworkProvider", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NlaSvc", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Nsi", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\nsiproxy.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NTDS", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\NtLmSsp", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\PNP_TDI", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\PolicyAgent", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Power", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\ProfDvc", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdbss", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdpcdd.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdpdd.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdpencdd.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdpwd.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\rdsessmgr", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\SCardSvr", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\SharedAccess", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Streams Drivers", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Tcpip", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\TDI", "", "Driver Group", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\tdpipe.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\tdtcp.sys", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\termservice", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\VaultSvc", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\WinDefend", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\Wlansvc", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\WudfUsbccidDriver", "", "Driver", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\WZCSVC", "", "Service", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E972-E325-11CE-BFC1-08002BE10318}", "", "Net", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E973-E325-11CE-BFC1-08002BE10318}", "", "NetClient", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E974-E325-11CE-BFC1-08002BE10318}", "", "NetService", RegistryValueKind.String)
+                        Registry.SetValue(localMachine & startSafeModewith & "\{4D36E975-E325-11CE-BFC1-08002BE10318}", "", "NetTrans", RegistryValueKind.String)
                     Catch ex As Exception
                         MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                        restored = False
                     End Try
             End Select
         End If
-        ' This message appears after the Select and the If, whatever the writes did.
-        MsgBox("Registry values restored to defaults", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+        ' This message appears only when every write above succeeded.
+        If restored Then MsgBox("Registry values restored to defaults", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
     End Sub
 
     ''' <summary>
@@ -189,8 +193,9 @@ Partial Public Class Form1
                               "Explorer.exe", RegistryValueKind.String)
         Catch ex As Exception
             MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            Exit Sub
         End Try
-        ' This line runs after the Try/Catch, so it also follows the error dialog.
+        ' This line is reached only when the write succeeded.
         MsgBox("Success key restored", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
 
     End Sub
@@ -217,6 +222,8 @@ Partial Public Class Form1
         ' Becomes 1 once any value is deleted, and decides which closing message is shown. An
         ' exception inside a block leaves it as it was.
         Dim foundkey As Integer = 0
+        ' Set when a block fails; its error is shown, and the not-found message is not.
+        Dim failed As Boolean = False
 
         Try
             Dim regKey As Microsoft.Win32.RegistryKey
@@ -248,11 +255,12 @@ Partial Public Class Form1
                     End If
                 Next
             End If
-            ' This Close sits inside the Try. Any exception it raises is swallowed by the empty
-            ' Catch, like every other failure in this block.
-            regKey.Close()
+            ' A missing key leaves regKey as Nothing, with nothing to close. Any failure in this
+            ' block is reported by the Catch, and the next block still runs.
+            If Not regKey Is Nothing Then regKey.Close()
         Catch ex As Exception
-
+            MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            failed = True
         End Try
 
         Try
@@ -273,9 +281,10 @@ Partial Public Class Form1
                     End If
                 Next
             End If
-            regKey.Close()
+            If Not regKey Is Nothing Then regKey.Close()
         Catch ex As Exception
-
+            MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            failed = True
         End Try
 
         Try
@@ -291,9 +300,10 @@ Partial Public Class Form1
                     End If
                 Next
             End If
-            regKey.Close()
+            If Not regKey Is Nothing Then regKey.Close()
         Catch ex As Exception
-
+            MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            failed = True
         End Try
 
         Try
@@ -312,13 +322,13 @@ Partial Public Class Form1
                     End If
                 Next
             End If
-            regKey.Close()
+            If Not regKey Is Nothing Then regKey.Close()
         Catch ex As Exception
-
+            MsgBox("Error writing registry key", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            failed = True
         End Try
 
-        ' With nothing deleted, or with every block failing, the "not found" message is shown
-        ' instead.
+        ' With nothing deleted and no block failing, the "not found" message is shown instead.
         If foundkey > 0 Then
             MsgBox("Desktop Repaired Successful", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
             Select Case MsgBox("Would You Like To Reset The Desktop Wallpaper", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
@@ -331,7 +341,7 @@ Partial Public Class Form1
                         Process.Start("Rundll32.exe", "shell32.dll,Control_RunDLL desk.cpl,,0")
                     End If
             End Select
-        Else
+        ElseIf Not failed Then
             MsgBox("No Bad Desktop Registry Keys Found", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
         End If
 

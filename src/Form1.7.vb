@@ -6,7 +6,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Deletes the NoDrives and NoViewOnDrives policy values from the user hive named by s21key.
-    ''' Any exception is swallowed, so no message is shown.
+    ''' An exception shows an error message instead of the result.
     ''' </summary>
     Private Sub UnHideDrivesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnHideDrivesToolStripMenuItem.Click
         Dim myKey As String
@@ -39,6 +39,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            MsgBox("Error writing registry key", 16)
         End Try
     End Sub
 

@@ -6,6 +6,7 @@ Public Class RegistryTests
     Private Const RestorePolicy As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Policies\Microsoft\Windows NT\SystemRestore"
     Private Const MyComputer As String = "{20D04FE0-3AEA-1069-A2D8-08002B30309D}"
     Private Const SafeBoot As String = "HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Control\SafeBoot"
+    Private Const TaskScheduler As String = "HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Task Scheduler5.0"
 
     <Fact>
     Public Sub ReEnableWritesTheTickedOptionsOnlyAndAsksToRestart()
@@ -13,10 +14,11 @@ Public Class RegistryTests
         Registry.SetValue(User & "Policies\NonEnum", MyComputer, 1)
         Reg.Remove(Hkcu & "Policies\system", "DisableCMD", "DisableTaskMgr")
         Reg.Remove(Hkcu & "Policies\Explorer", "NoRun", "NoControlPanel", "NoFolderOptions")
+        Registry.SetValue(TaskScheduler, "Task Creation", 1)
         Ui.Run(Sub(ui)
                    Dim main = ui.Main()
                    main.Button3.PerformClick()
-                   For Each ticked In {main.chreg, main.chtask, main.cpanel, main.chksrc, main.mycomp}
+                   For Each ticked In {main.chreg, main.chtask, main.cpanel, main.chksrc, main.mycomp, main.foldchk, main.taskscr}
                        Ui.ClickOption(ticked)
                    Next
                    ui.Answer(DialogResult.No)
@@ -32,9 +34,12 @@ Public Class RegistryTests
         Assert.False(Reg.Exists(RestorePolicy))
         Assert.Null(Reg.Value(User & "Policies\NonEnum", MyComputer))
         Assert.Equal(0, Reg.Value(User & "Policies\Explorer", "NoPropertiesMyComputer"))
+        Assert.Equal(&H80000001, Reg.Value(Hklm & "Explorer\Advanced\Folder\ClassicViewState", "HkeyRoot"))
+        Assert.Equal(&H80000002, Reg.Value(Hklm & "Explorer\Advanced\Folder\SimpleSharing", "HkeyRoot"))
+        Assert.Equal(0, Reg.Value(TaskScheduler, "Task Creation"))
         Assert.Null(Reg.Value(Hkcu & "Policies\system", "DisableCMD"))
         Assert.Null(Reg.Value(Hkcu & "Policies\Explorer", "NoRun"))
-        Assert.Null(Reg.Value(Hkcu & "Policies\Explorer", "NoFolderOptions"))
+        Assert.Equal(0, Reg.Value(Hkcu & "Policies\Explorer", "NoFolderOptions"))
     End Sub
 
     <Fact>
@@ -114,20 +119,27 @@ Public Class RegistryTests
     Public Sub SafeModeRestoreForSevenWritesBothListsWhenAnsweredYesOnly()
         Registry.LocalMachine.DeleteSubKeyTree("SYSTEM\CurrentControlSet\Control\SafeBoot\Minimal", False)
         Registry.LocalMachine.DeleteSubKeyTree("SYSTEM\CurrentControlSet\Control\SafeBoot\Network", False)
+        Dim blocked = Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", "system", "currentcontrolset", "control", "safeboot", "minimal")
         Ui.Run(Sub(ui)
                    Dim main = ui.Main()
                    ui.Answer(DialogResult.No)
                    main.WindowsVistaSevenToolStripMenuItem.PerformClick()
                    Assert.False(Reg.Exists(SafeBoot & "\Minimal"))
+                   ' A file where Minimal's key would be makes its writes fail, as without rights.
+                   File.WriteAllText(blocked, "")
                    ui.Answer(DialogResult.Yes)
                    main.WindowsVistaSevenToolStripMenuItem.PerformClick()
-                   Assert.Equal(3, ui.Messages.Count)
-                   Assert.Equal("Registry values restored to defaults", ui.Messages(2))
+                   File.Delete(blocked)
+                   Assert.Equal("Error writing registry key", ui.Messages.Last())
+                   ui.Answer(DialogResult.Yes)
+                   main.WindowsVistaSevenToolStripMenuItem.PerformClick()
+                   Assert.Equal(5, ui.Messages.Count)
+                   Assert.Equal("Registry values restored to defaults", ui.Messages(4))
                End Sub)
-        Assert.Equal("Service", Reg.Value(SafeBoot & "\Minimal\DcomLaunch", "(Default value)"))
-        Assert.Equal("Driver", Reg.Value(SafeBoot & "\Minimal\vga.sys", "(Default value)"))
-        Assert.Equal("Service", Reg.Value(SafeBoot & "\Network\DcomLaunch", "(Default value)"))
-        Assert.Equal("Service", Reg.Value(SafeBoot & "\Network\Dhcp", "(Default value)"))
+        Assert.Equal("Service", Reg.Value(SafeBoot & "\Minimal\DcomLaunch", ""))
+        Assert.Equal("Driver", Reg.Value(SafeBoot & "\Minimal\vga.sys", ""))
+        Assert.Equal("Service", Reg.Value(SafeBoot & "\Network\DcomLaunch", ""))
+        Assert.Equal("Service", Reg.Value(SafeBoot & "\Network\Dhcp", ""))
         Assert.False(Reg.Exists(SafeBoot & "\Minimal\Dhcp"))
     End Sub
 
@@ -168,8 +180,8 @@ Public Class RegistryTests
         For Each controlSet In {"CurrentControlSet", "ControlSet001", "ControlSet002"}
             Dim root = "HKEY_LOCAL_MACHINE\SYSTEM\" & controlSet & "\Control\SafeBoot"
             Assert.Equal("cmd.exe", Reg.Value(root, "AlternateShell"))
-            Assert.Equal("Service", Reg.Value(root & "\Minimal\AppMgmt", "(Default value)"))
-            Assert.Equal("Service", Reg.Value(root & "\Network\Dhcp", "(Default value)"))
+            Assert.Equal("Service", Reg.Value(root & "\Minimal\AppMgmt", ""))
+            Assert.Equal("Service", Reg.Value(root & "\Network\Dhcp", ""))
             Assert.False(Reg.Exists(root & "\Minimal\Dhcp"))
         Next
     End Sub

@@ -90,10 +90,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub TheToolsStartTheirProgramsAndGroupPolicyIsNotFoundOnXp()
-        ' A drive letter's path is a relative name here, found in the folder the program is in: it
-        ' starts in the run folder, and Edit Hosts moves it to Systemroot's.
-        Const gpedit As String = "C:\Windows\System32\gpedit.msc"
-        Directory.SetCurrentDirectory(Ui.RunDir)
+        ' Found under Systemroot, whichever folder the program is in (Edit Hosts moves it).
+        Dim gpedit = Path.Combine(Environment.GetEnvironmentVariable("Systemroot"), "System32", "gpedit.msc")
         Ui.ClearStarted()
         Ui.Run(Sub(ui)
                    Dim main = ui.Main()
@@ -112,7 +110,6 @@ Public Class StartTests
                    Assert.Empty(ui.Messages)
                End Sub)
         ' Windows XP Home has no gpedit.msc.
-        Directory.SetCurrentDirectory(Ui.RunDir)
         File.Move(gpedit, gpedit & ".away")
         Try
             Ui.WithVersion("5.1", Sub() Ui.Run(Sub(ui)
