@@ -72,8 +72,8 @@ Public Class Form2
                     nIndex += 1
 
                 End If
-                ' Progress is counted in KB. A 2,048-byte file adds 2.
-                Scan.ProgressBar1.Value = CInt(Scan.ProgressBar1.Value + myFileSize / 1024)
+                ' Progress is counted in KB. A 2,048-byte file adds 2, up to the bar's maximum.
+                Scan.ProgressBar1.Value = CInt(Math.Min(Scan.ProgressBar1.Maximum, Scan.ProgressBar1.Value + myFileSize / 1024))
 
 
             Next
@@ -103,7 +103,7 @@ Public Class Form2
             Dim spath As String = lvi.SubItems(1).Text
             Dim fi As New FileInfo(spath)
             Try
-                File.SetAttributes(spath, CInt(CStr(FileAttribute.Archive) & CStr(FileAttribute.Normal)))
+                File.SetAttributes(spath, FileAttribute.Archive Or FileAttribute.Normal)
                 fi.Delete()
                 lvi.Remove()
                 i += 1
@@ -123,7 +123,8 @@ Public Class Form2
     End Sub
     ''' <summary>
     ''' Scans drives one after another. The bar maximum is the drive's used space in KB, so 10 GiB
-    ''' used gives 10,485,760. CInt overflows above 2,147,483,647 KB, about 2 TiB.
+    ''' used gives 10,485,760. Above about 2 TiB it stays at 2,147,483,646 KB, one below the
+    ''' largest Integer, so the counter of the fill loop can step past it.
     ''' </summary>
     Public Sub startscan()
         Button4.Enabled = False
@@ -147,7 +148,7 @@ Public Class Form2
                 With Scan.ProgressBar1
                     .Value = 0
 
-                    .Maximum = CInt(size)
+                    .Maximum = CInt(Math.Min(size, Integer.MaxValue - 1))
                     Scan.Label2.Text = "Scanning Drive " & drive.Name.ToString
                     scandrive(rFullPath)
                     If Scan.abort Then Exit For
@@ -189,8 +190,9 @@ Public Class Form2
         If gx > 1 Then
             MsgBox("Please Only Select 1 Item", MsgBoxStyle.Exclamation)
             Exit Sub
-        Else
-            ' With nothing checked, the first item in list order is opened.
+        ElseIf ListView1.Items.Count > 0 Then
+            ' With nothing checked, the first item in list order is opened; an empty list opens
+            ' nothing.
             tmpStore = ListView1.Items(If(gx = 1, ListView1.CheckedIndices(0), 0)).SubItems(1).Text
             Process.Start("notepad.exe", tmpStore)
         End If

@@ -31,14 +31,22 @@ Public Class AutorunTests
 
     <Fact>
     Public Sub TheScanListsEveryAutorunInfOrSaysNoneWasFound()
-        Dim found = Infected()
+        ' Sparse disk images on either side of an autorun.inf sum to more than the drive's used space.
+        Dim disk = Path.Combine(Drive, "disk")
+        Dim found = Infected().Concat({Path.Combine(disk, "autorun.inf")}).ToArray()
+        Directory.CreateDirectory(disk)
+        For Each name In {"before.img", "autorun.inf", "after.img"}
+            Using stream As New FileStream(Path.Combine(disk, name), FileMode.Create)
+                If name.EndsWith(".img") Then stream.SetLength(1L << 30)
+            End Using
+        Next
         Ui.Run(Sub(ui)
                    Dim scan = Scanned(ui)
                    Assert.Equal(found.OrderBy(Function(p) p), Paths(scan))
                    Assert.All(scan.ListView1.Items.Cast(Of ListViewItem)(), Sub(i) Assert.Equal("autorun.inf", i.Text))
                    scan.Button4.PerformClick()
                    Assert.Equal(found.OrderBy(Function(p) p), Paths(scan))
-                   Assert.Equal({"Scan Complete  2 Files Found", "Scan Complete  2 Files Found"}, ui.Messages)
+                   Assert.Equal({"Scan Complete  3 Files Found", "Scan Complete  3 Files Found"}, ui.Messages)
                End Sub)
         For Each file In found : IO.File.Delete(file) : Next
         Ui.Run(Sub(ui)
@@ -92,7 +100,12 @@ Public Class AutorunTests
                    scan.ListView1.Items(0).Checked = False
                    scan.Button5.PerformClick()
                    Assert.Equal({"notepad.exe " & scan.ListView1.Items(1).SubItems(1).Text}, Ui.Started(1))
+                   scan.Button1.PerformClick()
+                   ui.Answer(DialogResult.Yes)
+                   scan.Button3.PerformClick()
+                   scan.Button5.PerformClick()
                End Sub)
+        Assert.Single(Ui.Started(0))
     End Sub
 
     <Fact>
