@@ -8,6 +8,8 @@ Public Class About
     Dim ypos(100) As Integer
     Dim bt As Integer
     Dim scrtxt() As String
+    ' The private font's data, which must stay allocated while the collection uses it.
+    Dim font_data As IntPtr
 
     Public privateFontCollection As PrivateFontCollection = New PrivateFontCollection()
 
@@ -69,11 +71,13 @@ Public Class About
                         ypos(i) = bt
                     End If
                 Next
+                myFont.Dispose()
             End If
 
             ' For a width of 320 this gives 320 / 2 / 4 - 6 = 34.
             Dim z As Integer = Me.Width / 2 / 4 - (12 \ 2)
             gr.DrawImage(img, z - 5, 4)
+            img.Dispose()
 
         End Using
     End Sub
@@ -95,8 +99,6 @@ Public Class About
         readscr()
         '-----------
 
-        Dim font_data As IntPtr
-
         Dim fdata As Byte()
 
         Dim fstream As System.IO.Stream
@@ -111,14 +113,18 @@ Public Class About
         Marshal.Copy(fdata, 0, font_data, fstream.Length)
 
         ' Paint uses Families(0) for the credits, so this must load before the credits are shown.
+        ' font_data is freed when the form closes, after the collection.
         privateFontCollection.AddMemoryFont(font_data, fstream.Length)
 
         fstream.Close()
 
-        Marshal.FreeCoTaskMem(font_data)
-
         Dim myFont As Font = New Font(privateFontCollection.Families(0), 30, FontStyle.Regular)
         '-----------
+    End Sub
+
+    Private Sub About_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        privateFontCollection.Dispose()
+        Marshal.FreeCoTaskMem(font_data)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
@@ -161,6 +167,7 @@ Public Class About
         Dim myGraphics As System.Drawing.Graphics
         myGraphics = Me.CreateGraphics()
         myGraphics.Clear(Color.White)
+        myGraphics.Dispose()
 
         credit = False
 
