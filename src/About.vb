@@ -29,7 +29,7 @@ Public Class About
         Next
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub About_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         Dim gr As Graphics = e.Graphics
 
         Dim mainrect As Rectangle = New Rectangle(0, 150, Me.ClientSize.Width, 325)
@@ -95,7 +95,7 @@ Public Class About
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub About_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         readscr()
         '-----------
 

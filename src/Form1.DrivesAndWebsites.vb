@@ -43,11 +43,11 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub gowebsites(mencall As Object)
+    Private Sub gowebsites(website As Object)
         Dim mp As Process = Nothing
         Dim mpsi As New ProcessStartInfo()
 
-        mpsi.FileName = mencall
+        mpsi.FileName = website
         mpsi.Arguments = ""
         mpsi.WindowStyle = ProcessWindowStyle.Normal
         mpsi.UseShellExecute = True

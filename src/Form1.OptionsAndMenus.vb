@@ -9,84 +9,84 @@ Partial Public Class Form1
     ''' CheckedChanged but never calls this handler again. Each click flips the state, so a second
     ''' click clears the option. The same pattern repeats for every option below.
     ''' </summary>
-    Private Sub chreg_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chreg.Click
+    Private Sub chreg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chreg.Click
         If chreg.Checked = True Then
             chreg.Checked = False
         Else
             chreg.Checked = True
         End If
     End Sub
-    Private Sub ckcmd_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckcmd.Click
+    Private Sub ckcmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckcmd.Click
         If ckcmd.Checked = True Then
             ckcmd.Checked = False
         Else
             ckcmd.Checked = True
         End If
     End Sub
-    Private Sub foldchk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles foldchk.Click
+    Private Sub foldchk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles foldchk.Click
         If foldchk.Checked = True Then
             foldchk.Checked = False
         Else
             foldchk.Checked = True
         End If
     End Sub
-    Private Sub chksrc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chksrc.Click
+    Private Sub chksrc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chksrc.Click
         If chksrc.Checked = True Then
             chksrc.Checked = False
         Else
             chksrc.Checked = True
         End If
     End Sub
-    Private Sub cpanel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cpanel.Click
+    Private Sub cpanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cpanel.Click
         If cpanel.Checked = True Then
             cpanel.Checked = False
         Else
             cpanel.Checked = True
         End If
     End Sub
-    Private Sub taskscr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles taskscr.Click
+    Private Sub taskscr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles taskscr.Click
         If taskscr.Checked = True Then
             taskscr.Checked = False
         Else
             taskscr.Checked = True
         End If
     End Sub
-    Private Sub chtask_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chtask.Click
+    Private Sub chtask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chtask.Click
         If chtask.Checked = True Then
             chtask.Checked = False
         Else
             chtask.Checked = True
         End If
     End Sub
-    Private Sub context_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles context.Click
+    Private Sub context_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles context.Click
         If context.Checked = True Then
             context.Checked = False
         Else
             context.Checked = True
         End If
     End Sub
-    Private Sub chrun_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chrun.Click
+    Private Sub chrun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chrun.Click
         If chrun.Checked = True Then
             chrun.Checked = False
         Else
             chrun.Checked = True
         End If
     End Sub
-    Private Sub mycomp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mycomp.Click
+    Private Sub mycomp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mycomp.Click
         If mycomp.Checked = True Then
             mycomp.Checked = False
         Else
             mycomp.Checked = True
         End If
     End Sub
-    Private Sub msconfig_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Msconfig.Click
+    Private Sub msconfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Msconfig.Click
         If Msconfig.Checked = True Then
             Msconfig.Checked = False
         Else
             Msconfig.Checked = True
         End If
     End Sub
-    Private Sub search_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles search.Click
+    Private Sub search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles search.Click
         If search.Checked = True Then
             search.Checked = False
         Else
@@ -345,7 +345,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub OpenToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
 
         Dim userprofile As String
         ' prokeys supplies the registry root that the per-user Explorer\Advanced paths below are
@@ -382,12 +382,12 @@ Partial Public Class Form1
 
         Me.Refresh()
     End Sub
-    Private Sub HostsToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HostsToolStripMenuItem.Click
+    Private Sub HostsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HostsToolStripMenuItem.Click
         Dim theDir As String
-        ' Despite the variable name, this reads SystemRoot, for example "C:\Windows". The path
+        ' This reads SystemRoot, for example "C:\Windows". The path
         ' becomes "C:\Windows\System32\drivers\etc\hosts".
-        Dim systemdrive As String = Environ("Systemroot")
-        theDir = systemdrive
+        Dim systemRoot As String = Environ("Systemroot")
+        theDir = systemRoot
         Try
             ' If SystemRoot cannot be entered, the user sees a message and Notepad is never
             ' started. The working directory is left at SystemRoot on success.
@@ -403,8 +403,8 @@ Partial Public Class Form1
         Dim theDir As String
         ' This has the same SystemRoot check as the hosts item. It opens "etc\Networks", for
         ' example "C:\Windows\System32\drivers\etc\Networks".
-        Dim systemdrive As String = Environ("Systemroot")
-        theDir = systemdrive
+        Dim systemRoot As String = Environ("Systemroot")
+        theDir = systemRoot
         Try
             Directory.SetCurrentDirectory(theDir)
         Catch theException As Exception
@@ -414,12 +414,12 @@ Partial Public Class Form1
         theDir = theDir & "\System32\drivers\etc\Networks"
         System.Diagnostics.Process.Start("notepad.exe", theDir)
     End Sub
-    Private Sub ServicesToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServicesToolStripMenuItem.Click
+    Private Sub ServicesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServicesToolStripMenuItem.Click
         Dim theDir As String
         ' This has the same SystemRoot check as the hosts item. It opens "etc\Services" under
         ' SystemRoot.
-        Dim systemdrive As String = Environ("Systemroot")
-        theDir = systemdrive
+        Dim systemRoot As String = Environ("Systemroot")
+        theDir = systemRoot
         Try
             Directory.SetCurrentDirectory(theDir)
         Catch theException As Exception
@@ -429,12 +429,12 @@ Partial Public Class Form1
         theDir = theDir & "\System32\drivers\etc\Services"
         System.Diagnostics.Process.Start("notepad.exe", theDir)
     End Sub
-    Private Sub ProtocolToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProtocolToolStripMenuItem.Click
+    Private Sub ProtocolToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProtocolToolStripMenuItem.Click
         Dim theDir As String
         ' This has the same SystemRoot check as the hosts item. It opens "etc\Protocol" under
         ' SystemRoot.
-        Dim systemdrive As String = Environ("Systemroot")
-        theDir = systemdrive
+        Dim systemRoot As String = Environ("Systemroot")
+        theDir = systemRoot
         Try
             Directory.SetCurrentDirectory(theDir)
         Catch theException As Exception
@@ -452,7 +452,7 @@ Partial Public Class Form1
     Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click
         About.Show()
     End Sub
-    Private Sub RaymondccForumToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaymondccForumToolStripMenuItem.Click
+    Private Sub RaymondccForumToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RaymondccForumToolStripMenuItem.Click
         Dim website As String = "http://www.forum.example/forum/general-forum/"
         Call gowebsites(website)
     End Sub

@@ -485,16 +485,16 @@ Partial Public Class Form1
             ' administrator rights.
             Dim SoftwarePoliciesMicrosoft As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft", True)
 
-            Dim Windowsbarricade As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows NT", True)
+            Dim SoftwarePoliciesMicrosoftWindowsNT As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows NT", True)
             ' DeleteSubKey with True as its second argument throws when the key is missing, so
             ' both levels are checked for existence first.
             If SoftwarePoliciesMicrosoft.OpenSubKey("Windows NT") IsNot Nothing Then
-                If Windowsbarricade.OpenSubKey("SystemRestore") IsNot Nothing Then
+                If SoftwarePoliciesMicrosoftWindowsNT.OpenSubKey("SystemRestore") IsNot Nothing Then
                     ' Deleting the SystemRestore policy key removes every value in it at once
                     ' instead of resetting them one by one. DeleteSubKey throws if that key has
                     ' subkeys of its own.
-                    Windowsbarricade.DeleteSubKey("SystemRestore", True)
-                    Windowsbarricade.Close()
+                    SoftwarePoliciesMicrosoftWindowsNT.DeleteSubKey("SystemRestore", True)
+                    SoftwarePoliciesMicrosoftWindowsNT.Close()
                 End If
                 SoftwarePoliciesMicrosoft.Close()
             End If
