@@ -33,13 +33,13 @@ Partial Public Class Form1
 
             If SOFTWARE IsNot Nothing Then SOFTWARE.Close()
             If val > 0 Then
-                MsgBox("Drives Visible", 64)
+                MsgBox("Drives Visible", MsgBoxStyle.Information)
             Else
-                MsgBox("No Drives Hidden", 64)
+                MsgBox("No Drives Hidden", MsgBoxStyle.Information)
             End If
 
         Catch ex As Exception
-            MsgBox("Error writing registry key", 16)
+            MsgBox("Error writing registry key", MsgBoxStyle.Critical)
         End Try
     End Sub
 

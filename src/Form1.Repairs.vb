@@ -13,9 +13,9 @@ Partial Public Class Form1
         ' set once the writes start and cleared by any failed write.
         Dim restored As Boolean = False
         If osversion() > 5 Then
-            Select Case MsgBox("Re-Enable will Delete registry modifications and reset to defaults" & Chr(13) & _
-                               "Re-Enable will NOT enable safemode if disabled by NoSafeMode.exe " & Chr(13) & " " _
-                               & Chr(13) & "Do you wish to continue", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo)
+            Select Case MsgBox("Re-Enable will Delete registry modifications and reset to defaults" & vbCr & _
+                               "Re-Enable will NOT enable safemode if disabled by NoSafeMode.exe " & vbCr & " " _
+                               & vbCr & "Do you wish to continue", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo)
                 Case MsgBoxResult.No
                     Exit Sub
                 Case Else
