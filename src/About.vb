@@ -118,7 +118,6 @@ Public Class About
 
         fstream.Close()
 
-        Dim myFont As Font = New Font(privateFontCollection.Families(0), 30, FontStyle.Regular)
         '-----------
     End Sub
 

@@ -6,9 +6,7 @@ Public Class FileDump
     ''' Loads the whole file into memory in one call, through the inherited ReadAllBytes.
     ''' </summary>
     Public Function Read(ByVal fName As String) As Byte()
-        Dim b() As Byte
-        b = ReadAllBytes(fName)
-        Return b
+        Return ReadAllBytes(fName)
     End Function
 
 

@@ -152,9 +152,8 @@ Partial Public Class Form1
             Label1.Text = "Mode: " & WinType
         End If
 
-        Dim a As String
         ' Called for its side effect of setting s21key.
-        a = prokeys()
+        prokeys()
     End Sub
 
 End Class

@@ -142,10 +142,6 @@ Partial Public Class Form1
 
     End Sub
 #End Region
-    Private Sub MenuStrip_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
-
-
-    End Sub
     Private Sub WindowsXPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WindowsXPToolStripMenuItem.Click
         ' The repair runs only when osversion is 5. For any other value, choosing this menu item
         ' does nothing and shows no message.

@@ -7,13 +7,11 @@ Imports System.Runtime.InteropServices
 Public Class Form2
 
     Private Scan As New ScanDelAutorun
-    Public myCaller As New ScanDelAutorun
     ''' <summary>
     ''' This is the next ImageList index and the hit count. Every hit adds one icon and one item, so
     ''' they stay aligned. A rescan clears both lists and starts it again at 0.
     ''' </summary>
     Private nIndex As Integer = 0
-    Dim Label2
 
 
 
@@ -144,7 +142,6 @@ Public Class Form2
                 rFullPath = drive.RootDirectory.ToString
                 UsedSpace = drive.TotalSize - drive.TotalFreeSpace
                 size = UsedSpace / 1024
-                Dim pProgress As New ProgressBar
                 With Scan.ProgressBar1
                     .Value = 0
 
