@@ -1,8 +1,6 @@
 Imports Microsoft.Win32
 
-Imports System.Security
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Deletes the NoDrives and NoViewOnDrives policy values from the user hive named by s21key.

@@ -1,6 +1,4 @@
-Imports System.Net.WebRequestMethods
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents FenvivioForumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 

@@ -1,7 +1,6 @@
 Imports Microsoft.Win32
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Dim s21key$
 

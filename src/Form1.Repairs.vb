@@ -1,7 +1,6 @@
 Imports Microsoft.Win32
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Rewrites the SafeBoot lists that decide what loads in safe mode, but only when osversion()
