@@ -169,8 +169,7 @@ Partial Public Class Form1
             theDir = theDir & "\ntldr"
             ' The file's attributes are reset to Normal before it is read. Opening it later with
             ' ReadWrite access fails if it is still marked read-only.
-            Dim Attributes As FileAttributes = FileAttributes.Normal
-            File.SetAttributes(theDir, Attributes)
+            File.SetAttributes(theDir, FileAttributes.Normal)
             ' This default message is replaced only when the byte pattern below is found and
             ' patched.
             Dim NTLDR_MODIFIED As String = theDir & " Has not been modified"
