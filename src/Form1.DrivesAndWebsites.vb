@@ -7,8 +7,7 @@ Partial Public Class Form1
     ''' An exception shows an error message instead of the result.
     ''' </summary>
     Private Sub UnHideDrivesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnHideDrivesToolStripMenuItem.Click
-        Dim myKey As String
-        myKey = prokeys()
+        prokeys()
 
         Dim val As Integer = 0
         Try

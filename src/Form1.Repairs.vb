@@ -214,9 +214,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub RepairDesktopIconsBackgroupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RepairDesktopIconsBackgroupToolStripMenuItem.Click
 
-        Dim proid As String
-
-        proid = prokeys()
+        prokeys()
 
         ' Becomes 1 once any value is deleted, and decides which closing message is shown. An
         ' exception inside a block leaves it as it was.
